@@ -28,7 +28,7 @@ Partial Class formOrdina3
         Me.mnuCol = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuGrigio = New System.Windows.Forms.ToolStripMenuItem()
         Me.WinFormResizer1 = New FengariSystem.Windows.Forms.WinFormResizer(Me.components)
-        Me.CtrlEsattiErratiOrizzontale1 = New LibBririvex.ctrlEsattiErratiOrizzontale()
+        Me.CtrlEsattiErratiOrizzontale1 = New LibIvana.ctrlEsattiErratiOrizzontale()
         Me.PulsanteAvanti = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TimerScansione = New System.Windows.Forms.Timer(Me.components)
@@ -327,7 +327,7 @@ Partial Class formOrdina3
     Public WithEvents mnuCol As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuGrigio As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WinFormResizer1 As FengariSystem.Windows.Forms.WinFormResizer
-    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibBririvex.ctrlEsattiErratiOrizzontale
+    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibIvana.ctrlEsattiErratiOrizzontale
     Friend WithEvents PulsanteAvanti As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TimerScansione As System.Windows.Forms.Timer

@@ -1,4 +1,4 @@
-Imports LibBririvex
+Imports LibIvana
 
 Partial Friend Class formOrdina3
     Private UltimoNumeroMatrice As Integer = 2
@@ -87,7 +87,7 @@ Partial Friend Class formOrdina3
         ' Picks a story not shown in the last four exercises whose folder has a 3.png. Once four
         ' exercises have been played, this loop ends only if at least five of the folders 01 to
         ' QuantiSwf contain 3.png.
-        While Not IO.File.Exists(CartellaImmagini & NumCartella & "\3.png") Or CasoFilmato = CasoFilmatoUltimo Or CasoFilmato = CasoFilmatoPenultimo Or CasoFilmato = CasoFilmatoTerzultimo Or CasoFilmato = CasoFilmatoQuartultimo
+        While Not IO.File.Exists(CartellaImmagini & NumCartella & IO.Path.DirectorySeparatorChar & "3.png") Or CasoFilmato = CasoFilmatoUltimo Or CasoFilmato = CasoFilmatoPenultimo Or CasoFilmato = CasoFilmatoTerzultimo Or CasoFilmato = CasoFilmatoQuartultimo
             CasoFilmato = MioRandom.Next(1, QuantiSwf + 1)
             NumCartella = Format(CasoFilmato, "00")
         End While
@@ -107,7 +107,7 @@ Partial Friend Class formOrdina3
         Dim VerificaRepeat(5) As Integer
         For RipResto = 1 To 5
             VerificaRepeat(RipResto) = RipResto
-            If Not IO.File.Exists(CartellaImmagini & NumCartella & "\" & RipResto.ToString.Trim & ".png") Then
+            If Not IO.File.Exists(CartellaImmagini & NumCartella & IO.Path.DirectorySeparatorChar & RipResto.ToString.Trim & ".png") Then
                 VerificaRepeat(RipResto) = 0
             End If
         Next
@@ -132,7 +132,7 @@ Partial Friend Class formOrdina3
             While ImmaginiDaSpostare(Scelto).Tag <> ""
                 Scelto = MioRandom.Next(UltimoNumeroMatrice + 1)
             End While
-            ImmaginiDaSpostare(Scelto).Image = Image.FromFile(CartellaImmagini & NumCartella & "\" & NumeriEstratti(NumImm + 1).ToString.Trim & ".png")
+            ImmaginiDaSpostare(Scelto).Image = Image.FromFile(CartellaImmagini & NumCartella & IO.Path.DirectorySeparatorChar & NumeriEstratti(NumImm + 1).ToString.Trim & ".png")
             ' The tag is the picture's rank in time (0 to 2). It matches the slot index put in the
             ' fixed box tag, which is how every mode checks an answer.
             ImmaginiDaSpostare(Scelto).Tag = NumImm.ToString.Trim

@@ -104,7 +104,7 @@ Friend Class formOrdina4
         ' Only a story whose folder holds 4.png and that is not among the last four shown is
         ' accepted. From the fifth round on, at least five such stories must exist. Format "00"
         ' turns 7 into "07".
-        Do While IO.File.Exists(CartellaImmagini & CasoSwf & "\4.png") = False Or
+        Do While IO.File.Exists(CartellaImmagini & CasoSwf & IO.Path.DirectorySeparatorChar & "4.png") = False Or
     CasoFilmato = CasoFilmatoUltimo Or
     CasoFilmato = CasoFilmatoPenultimo Or
     CasoFilmato = CasoFilmatoTerzultimo Or
@@ -143,7 +143,7 @@ Friend Class formOrdina4
 
             ImmaginiDisponibili(QualeImmagine) = QualeImmagine
 
-            If IO.File.Exists(CartellaImmagini & CasoSwf & "\" & QualeImmagine.ToString.Trim & ".png") = False Then
+            If IO.File.Exists(CartellaImmagini & CasoSwf & IO.Path.DirectorySeparatorChar & QualeImmagine.ToString.Trim & ".png") = False Then
                 ImmaginiDisponibili(QualeImmagine) = 0
             End If
         Next
@@ -174,7 +174,7 @@ Friend Class formOrdina4
             Do While Not ImmaginiDaSpostare(PosizioneCasuale).Tag = ""
                 PosizioneCasuale = MioRandom.Next(UltimoNumeroMatrice + 1)
             Loop
-            ImmaginiDaSpostare(PosizioneCasuale).Image = Image.FromFile(CartellaImmagini & CasoSwf & "\" & ImmaginiDisponibiliFilmato(QualeImmagine + 1).ToString.Trim & ".png")
+            ImmaginiDaSpostare(PosizioneCasuale).Image = Image.FromFile(CartellaImmagini & CasoSwf & IO.Path.DirectorySeparatorChar & ImmaginiDisponibiliFilmato(QualeImmagine + 1).ToString.Trim & ".png")
             ' The tag is the correct slot index, which matches the Ferme tag set above.
             ImmaginiDaSpostare(PosizioneCasuale).Tag = QualeImmagine.ToString.Trim
         Next

@@ -1,4 +1,4 @@
-Imports LibIvana.clsColoriForm
+Imports LibIvana
 
 Imports gCursorLib
 Imports libTastiere
@@ -135,7 +135,7 @@ Friend Class formOrdina5
 
         ' Skips folders with no fifth frame and the last four movies shown. This needs at least
         ' five usable folders, or the loop never ends.
-        Do While IO.File.Exists(CartellaImmagini & Caso & "\5.png") = False Or CasoFilmato = CasoFilmatoUltimo Or CasoFilmato = CasoFilmatoPenultimo Or CasoFilmato = CasoFilmatoTerzultimo Or CasoFilmato = CasoFilmatoQuartultimo
+        Do While IO.File.Exists(CartellaImmagini & Caso & IO.Path.DirectorySeparatorChar & "5.png") = False Or CasoFilmato = CasoFilmatoUltimo Or CasoFilmato = CasoFilmatoPenultimo Or CasoFilmato = CasoFilmatoTerzultimo Or CasoFilmato = CasoFilmatoQuartultimo
             CasoFilmato = MioRandom.Next(1, QuantiSwf + 1)
             Caso = Format(CasoFilmato, "00")
 
@@ -169,7 +169,7 @@ Friend Class formOrdina5
             Loop
 
             ' Frame file n+1 goes to a random box, and its tag n names the slot it belongs in.
-            ImmaginiDaSpostare(Numero).Image = Image.FromFile(CartellaImmagini & Caso & "\" & (n + 1).ToString.Trim & ".png")
+            ImmaginiDaSpostare(Numero).Image = Image.FromFile(CartellaImmagini & Caso & IO.Path.DirectorySeparatorChar & (n + 1).ToString.Trim & ".png")
 
             ImmaginiDaSpostare(Numero).Tag = n.ToString.Trim
         Next
