@@ -10,25 +10,31 @@ Namespace libTastiere
         Private Const WM_KEYUP As Integer = &H101
 
         ''' <summary>
-        ''' Raised for each key pressed while the form of this control is active, with the key's
+        ''' Raised for each key that reaches the form of this control, with the key's
         ''' Keys name as Windows gives it ("Space", "Return", "Left", "Right").
         ''' </summary>
         Public Event TastoDown(ByVal QualeTasto As String)
         Public Event TastoUp(ByVal QualeTasto As String)
 
-        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
-            MyBase.OnHandleCreated(e)
+        ''' <summary>
+        ''' A hook has nothing to show.
+        ''' </summary>
+        Public Sub New()
+            Visible = False
             Application.AddMessageFilter(Me)
         End Sub
 
-        Protected Overrides Sub OnHandleDestroyed(ByVal e As EventArgs)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             Application.RemoveMessageFilter(Me)
-            MyBase.OnHandleDestroyed(e)
+            MyBase.Dispose(disposing)
         End Sub
 
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
             If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_KEYUP Then Return False
-            If FindForm() Is Nothing OrElse FindForm() IsNot Form.ActiveForm Then Return False
+            ' The keys go to the focused window of the active form; X without a window manager
+            ' activates no form, so the window that the key is sent to tells which form has it.
+            Dim Destinazione As Control = Control.FromChildHandle(m.HWnd)
+            If Destinazione Is Nothing OrElse Destinazione.TopLevelControl IsNot TopLevelControl Then Return False
             Dim Tasto As Keys = CType(m.WParam.ToInt32() And Keys.KeyCode, Keys)
             ' Mono names 13 "Enter", Windows "Return".
             Dim Nome As String = If(Tasto = Keys.Return, "Return", Tasto.ToString())
