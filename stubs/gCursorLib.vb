@@ -85,8 +85,11 @@ Namespace gCursorLib
         ''' border, and the picture over it when ConImmagine.
         ''' </summary>
         Public Sub MakeCursor(ByVal ConImmagine As Boolean)
-            Dim Area As New Rectangle(0, 0, Math.Max(1, gImageBox.Width), Math.Max(1, gImageBox.Height))
-            Using Disegno As New Bitmap(Area.Width, Area.Height)
+            ' A cursor file takes at most 255 pixels a side, and Mono's X11 cursors a width and
+            ' height in whole bytes; the rest stays transparent.
+            Dim Scala As Double = Math.Min(1, 248 / Math.Max(1, Math.Max(gImageBox.Width, gImageBox.Height)))
+            Dim Area As New Rectangle(0, 0, Math.Max(1, CInt(gImageBox.Width * Scala)), Math.Max(1, CInt(gImageBox.Height * Scala)))
+            Using Disegno As New Bitmap(((Area.Width + 7) \ 8) * 8, ((Area.Height + 7) \ 8) * 8)
                 Using Grafica As Graphics = Graphics.FromImage(Disegno)
                     If gShowImageBox Then
                         Using Pennello As New SolidBrush(Color.FromArgb(255 - gIBTransp, gImageBoxColor))
@@ -104,9 +107,57 @@ Namespace gCursorLib
                         End Using
                     End If
                 End Using
-                _gCursor = New Cursor(Disegno.GetHicon())
+                _gCursor = CreaCursore(Disegno)
             End Using
         End Sub
+
+        ''' <summary>
+        ''' The picture as a .cur file with its hot spot where gHotSpot puts it, for Mono's X11
+        ''' cursors take a cursor file, not an icon handle.
+        ''' </summary>
+        Private Function CreaCursore(ByVal Disegno As Bitmap) As Cursor
+            ' ContentAlignment takes four bits a row: 1, 2, 4 for left, centre, right.
+            Dim Allineamento As Integer = CInt(gHotSpot)
+            Dim Riga As Integer = If(Allineamento < &H10, 0, If(Allineamento < &H100, 1, 2))
+            Dim Colonna As Integer = Array.IndexOf({1, 2, 4}, Allineamento >> (4 * Riga))
+            Dim Larghezza As Integer = Disegno.Width, Altezza As Integer = Disegno.Height
+            Dim RigaMaschera As Integer = ((Larghezza + 31) \ 32) * 4
+            Dim Dati As Integer = 40 + Larghezza * Altezza * 4 + RigaMaschera * Altezza
+            Dim Flusso As New IO.MemoryStream()
+            Dim Scrittore As New IO.BinaryWriter(Flusso)
+            ' The header: a cursor file with one image.
+            For Each Valore As UShort In {0US, 2US, 1US}
+                Scrittore.Write(Valore)
+            Next
+            Scrittore.Write(CByte(Larghezza Mod 256))
+            Scrittore.Write(CByte(Altezza Mod 256))
+            Scrittore.Write(New Byte() {0, 0})
+            Scrittore.Write(CUShort(Colonna * (Larghezza - 1) \ 2))
+            Scrittore.Write(CUShort(Riga * (Altezza - 1) \ 2))
+            Scrittore.Write(Dati)
+            Scrittore.Write(22)
+            ' The picture: a 32-bit bitmap of twice the height, colours then the mask, bottom up.
+            For Each Valore As Integer In {40, Larghezza, Altezza * 2}
+                Scrittore.Write(Valore)
+            Next
+            Scrittore.Write(CShort(1))
+            Scrittore.Write(CShort(32))
+            For Each Valore As Integer In {0, Dati - 40, 0, 0, 0, 0}
+                Scrittore.Write(Valore)
+            Next
+            Dim Maschera(RigaMaschera * Altezza - 1) As Byte
+            For Y As Integer = Altezza - 1 To 0 Step -1
+                For X As Integer = 0 To Larghezza - 1
+                    Dim Punto As Color = Disegno.GetPixel(X, Y)
+                    Scrittore.Write(Punto.ToArgb())
+                    Dim Posizione As Integer = (Altezza - 1 - Y) * RigaMaschera + X \ 8
+                    If Punto.A = 0 Then Maschera(Posizione) = Maschera(Posizione) Or CByte(&H80 >> (X Mod 8))
+                Next
+            Next
+            Scrittore.Write(Maschera)
+            Flusso.Position = 0
+            Return New Cursor(Flusso)
+        End Function
     End Class
 
     ''' <summary>
