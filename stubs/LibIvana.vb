@@ -228,7 +228,7 @@ Namespace LibIvana
 
         Public Sub New()
             Controls.AddRange(New Control() {Faccia, EtichettaEsatti, EtichettaErrati})
-            Aggiorna()
+            DimensioneFont = Dimensione
         End Sub
 
         Public Property ColoreEtichette As Color
@@ -247,6 +247,8 @@ Namespace LibIvana
             End Get
             Set(ByVal value As Integer)
                 Dimensione = value
+                EtichettaEsatti.Font = New Font("Verdana", value, FontStyle.Bold)
+                EtichettaErrati.Font = EtichettaEsatti.Font
                 Aggiorna()
             End Set
         End Property
@@ -311,9 +313,6 @@ Namespace LibIvana
         End Sub
 
         Private Sub Aggiorna()
-            Dim Carattere As New Font("Verdana", Dimensione, FontStyle.Bold)
-            EtichettaEsatti.Font = Carattere
-            EtichettaErrati.Font = Carattere
             EtichettaEsatti.Text = TestoEsatti & " " & Esatti
             EtichettaErrati.Text = TestoErrati & " " & Errati
         End Sub

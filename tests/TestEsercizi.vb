@@ -9,9 +9,9 @@ Public Class TestEsercizi
     ''' What a finished exercise shows: the pictures in time order above, none below, one right
     ''' answer, Avanti enabled and the story's movie.
     ''' </summary>
-    Private Shared Function Finito(ByVal Modulo As Form, ByVal Numeri As IEnumerable(Of Integer), ByVal Errati As Integer) As String
+    Private Shared Function Finito(ByVal Modulo As Form, ByVal Numeri As IEnumerable(Of Integer)) As String
         Dim StoriaMostrata As Integer = Storia(Riga(Modulo, "Ferma")(0).Image)
-        Return String.Join(" ", Numeri.OrderBy(Function(N) N)) & " | 0 below | Esatti 1, Errati " & Errati & " | Avanti True | " & StoriaMostrata.ToString("00") & ".swf"
+        Return String.Join(" ", Numeri.OrderBy(Function(N) N)) & " | 0 below | Esatti 1, Errati 0 | Avanti True | " & StoriaMostrata.ToString("00") & ".swf"
     End Function
 
     <Fact>
@@ -26,7 +26,7 @@ Public Class TestEsercizi
                            For Posto As Integer = Pezzi.Count - 1 To 0 Step -1
                                Trascina(Modulo, Pezzi(Posto), Riga(Modulo, "Ferma")(Posto))
                            Next
-                           Atteso = Finito(Modulo, Numeri, 0)
+                           Atteso = Finito(Modulo, Numeri)
                            Visto = Stato(Modulo)
                        End Sub)
         Assert.Equal(Atteso, Visto)
@@ -41,7 +41,7 @@ Public Class TestEsercizi
                            Dim Modulo As Form = Aperta(Of formOrdina4)()
                            Dim Pezzi = DaMettere(Modulo)
                            Pezzi.ForEach(AddressOf Clicca)
-                           Atteso = Finito(Modulo, Pezzi.Select(Function(Pezzo) Numero(Pezzo.Image)), 0)
+                           Atteso = Finito(Modulo, Pezzi.Select(Function(Pezzo) Numero(Pezzo.Image)))
                            Visto = Stato(Modulo)
                        End Sub)
         Assert.Equal(Atteso, Visto)
@@ -63,7 +63,7 @@ Public Class TestEsercizi
                                If DaMettere(Modulo).Count = 0 Then Exit For
                                Tasto(Modulo, If(Inquadrata(Modulo) Is DaMettere(Modulo)(0), Keys.Return, Keys.Space))
                            Next
-                           Atteso = Finito(Modulo, Numeri, 0)
+                           Atteso = Finito(Modulo, Numeri)
                            Visto = Stato(Modulo)
                            Tasto(Modulo, Keys.Return)
                            Dopo = Stato(Modulo)
