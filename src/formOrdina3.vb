@@ -217,6 +217,9 @@ Partial Friend Class formOrdina3
         ' handled.
         ImmagineInMovimento = sender
         sender.DoDragDrop(obj, DragDropEffects.Copy)
+        ' The drag has ended: release its cursor and the copy of the picture that it carried.
+        GCursorPicBox.Dispose()
+        obj.GetImage().Dispose()
     End Sub
     Private Sub ImmaginiFerme_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         If My.Settings.UtilizzaClic = True Then Exit Sub

@@ -274,6 +274,9 @@ Friend Class formOrdina4
         ' ImmaginiFerme_DragDrop reads this field during the drop.
         ImmagineInMovimento = sender
         sender.DoDragDrop(dataObj, DragDropEffects.Copy)
+        ' The drag has ended: release its cursor and the copy of the picture that it carried.
+        GCursorPicBox.Dispose()
+        dataObj.GetImage().Dispose()
 
     End Sub
 

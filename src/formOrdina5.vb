@@ -283,6 +283,9 @@ Friend Class formOrdina5
         ' this box.
         ImmagineInMovimento = sender
         sender.DoDragDrop(dragData, DragDropEffects.Copy)
+        ' The drag has ended: release its cursor and the copy of the picture that it carried.
+        GCursorPicBox.Dispose()
+        dragData.GetImage().Dispose()
 
     End Sub
 

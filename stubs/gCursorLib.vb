@@ -74,10 +74,19 @@ Namespace gCursorLib
         End Sub
 
         Public Sub New(ByVal Immagine As Image, ByVal Larghezza As Integer, ByVal Altezza As Integer, ByVal Tipo As eType, ByVal Trasparenza As Integer)
-            gImage = New Bitmap(Immagine)
+            ' The picture handed in is kept, and released with the cursor.
+            gImage = If(TryCast(Immagine, Bitmap), New Bitmap(Immagine))
             gImageBox = New Size(Larghezza, Altezza)
             gType = Tipo
             gITransp = Trasparenza
+        End Sub
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then
+                gImage?.Dispose()
+                _gCursor?.Dispose()
+            End If
+            MyBase.Dispose(disposing)
         End Sub
 
         ''' <summary>
