@@ -256,7 +256,7 @@ Friend Class formOrdina4
 
         If My.Settings.UtilizzaClic Then Exit Sub
 
-        GCursorPicBox = New gCursor(sender.Image.Clone, sender.width, sender.height, 1, 80)
+        GCursorPicBox = New gCursor(sender.Image.Clone, sender.width, sender.height, gCursor.eType.CursorImageName, 80)
         With GCursorPicBox
             .gHotSpot = ContentAlignment.MiddleCenter
             .gBlackBitBack = True

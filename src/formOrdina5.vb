@@ -263,7 +263,7 @@ Friend Class formOrdina5
 
         End If
         ' The cursor shows a copy of the dragged picture at the box's size.
-        GCursorPicBox = New gCursor(sender.Image.Clone(), sender.width, sender.height, 1, 80)
+        GCursorPicBox = New gCursor(sender.Image.Clone(), sender.width, sender.height, gCursor.eType.CursorImageName, 80)
 
         With GCursorPicBox
             .gHotSpot = ContentAlignment.MiddleCenter
