@@ -198,7 +198,7 @@ Partial Friend Class formOrdina3
     End Sub
     Private Sub ImmaginiDaSpostare_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If My.Settings.UtilizzaClic = True Then Exit Sub
-        GCursorPicBox = New gCursorLib.gCursor(sender.Image.Clone, CInt(sender.width), CInt(sender.height), gCursorLib.gCursor.eType.CursorImageName, 80)
+        GCursorPicBox = New gCursorLib.gCursor(sender.Image.Clone, sender.width, sender.height, gCursorLib.gCursor.eType.CursorImageName, 80)
         With GCursorPicBox
             .gHotSpot = ContentAlignment.MiddleCenter
             .gBlackBitBack = True

@@ -269,7 +269,7 @@ Friend Class formOrdina4
         End With
 
         Dim dataObj As New DataObject()
-        dataObj.SetImage(CType(sender.Image.Clone, Image))
+        dataObj.SetImage(sender.Image.Clone)
         ' This must be set before DoDragDrop, because that call blocks until the drop ends and
         ' ImmaginiFerme_DragDrop reads this field during the drop.
         ImmagineInMovimento = sender
