@@ -44,9 +44,9 @@ Friend Class formOrdina4
     Private Sub CalcolaNumeroFilmati()
         QuantiSwf = 0
         Dim Directory As New IO.DirectoryInfo(CartellaSwf)
-        For Each Immagine As IO.FileInfo In Directory.GetFiles("*.swf", IO.SearchOption.TopDirectoryOnly)
+        For Each Filmato As IO.FileInfo In Directory.GetFiles("*.swf", IO.SearchOption.TopDirectoryOnly)
             QuantiSwf = QuantiSwf + 1
-        Next Immagine
+        Next Filmato
     End Sub
 
     Private Sub ImpostaMatrici()
