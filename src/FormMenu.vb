@@ -13,9 +13,7 @@ Class FormMenu
     End Sub
 
     Private Sub mnuInformazioni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInformazioni.Click
-        Dim myMessage As String
-        myMessage = "Ordine temporale - 3°"
-        LibIvana.clsInformazioni.InformazioniMie(myMessage, "versione 2.0", LibIvana.clsInformazioni.QualiColori.giogiovio, True)
+        LibIvana.clsInformazioni.InformazioniMie("Ordine temporale - 3°", "versione 2.0", LibIvana.clsInformazioni.QualiColori.giogiovio, True)
     End Sub
 
     Private Sub FormMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
